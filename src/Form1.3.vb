@@ -252,6 +252,25 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button_KNT_Zapisz_Click(sender As System.Object, e As System.EventArgs) Handles Button_KNT_Zapisz.Click
+        ' The new contractor is stored in cdn.Kontrahenci, so that a document can be made for it.
+        Using Polaczenie As New SqlConnection(Polaczenie_SQL), Polecenie As New SqlCommand("INSERT INTO CDN.Kontrahenci (Knt_Kod, Knt_Nazwa1, Knt_Nazwa2, Knt_Nazwa3, Knt_NIP, Knt_NipE, Knt_Ulica, Knt_NrDomu, Knt_NrLokalu, Knt_KodPocztowy, Knt_Miasto, Knt_FplID, Knt_Termin) " &
+                                                                                          "VALUES (@Kod, @Nazwa1, @Nazwa2, @Nazwa3, @NIP, @NipE, @Ulica, @NrDomu, @NrLokalu, @KodPocztowy, @Miasto, isnull((SELECT max(FPl_FPlId) FROM CDN.FormyPlatnosci WHERE FPl_Nazwa = @Forma), 0), @Termin)", Polaczenie)
+            Polecenie.Parameters.AddWithValue("@Kod", TextBox_KNT_KOD.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@Nazwa1", TextBox_KNT_Nazwa1.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@Nazwa2", TextBox_KNT_Nazwa2.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@Nazwa3", TextBox_KNT_Nazwa3.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@NIP", TextBox_KNT_NIP.Text.Replace("-", "").Replace(" ", ""))
+            Polecenie.Parameters.AddWithValue("@NipE", TextBox_KNT_NIP.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@Ulica", TextBox_KNT_Adres1.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@NrDomu", TextBox_KNT_Adres2.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@NrLokalu", TextBox_KNT_Adres3.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@KodPocztowy", TextBox_KNT_Adres4.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@Miasto", TextBox_KNT_Adres5.Text.Trim)
+            Polecenie.Parameters.AddWithValue("@Forma", ComboBox_KNT_FormaPlatnosci.Text)
+            Polecenie.Parameters.AddWithValue("@Termin", CInt(NumericUpDown_KNT_FormaPlatnosci.Value))
+            Polaczenie.Open()
+            Polecenie.ExecuteNonQuery()
+        End Using
         TextBox_KNT_KOD.ReadOnly = True
         TextBox_KNT_Nazwa1.ReadOnly = True
         TextBox_KNT_Nazwa2.ReadOnly = True
@@ -295,6 +314,16 @@ Partial Public Class Form1
         ' The save button is disabled last, so it stays off until the next new-customer entry
         ' changes a field.
         Button_KNT_Zapisz.Enabled = False
+        Button_KNT_Dodaj.Enabled = True
+        Button_KNT_Anuluj.Enabled = False
+
+        ' The list is read again with the new contractor selected.
+        Dim _Kod As String = TextBox_KNT_KOD.Text.Trim
+        TextBox_KNT_Filtr.Text = ""
+        Wczytaj_Kontrahentow()
+        For Each Wiersz As DataGridViewRow In DGV_KNT.Rows
+            If Wiersz.Cells("DGV_KNT_KOD").Value.ToString.Trim = _Kod Then DGV_KNT.CurrentCell = Wiersz.Cells("DGV_KNT_KOD")
+        Next
     End Sub
 
     Private Sub Button_KNT_Dodaj_Click(sender As System.Object, e As System.EventArgs) Handles Button_KNT_Dodaj.Click
@@ -491,7 +520,7 @@ Partial Public Class Form1
             ' and trailing spaces are trimmed first, so a filter of only spaces counts as no
             ' filter.
             Dim Filtr As String = TextBox_DOK_Filtr.Text.Trim.Replace("'", "''")
-            SQL_W = "Twr_Kod like '%" & Filtr & "%' or Twr_EAN like '%" & Filtr & "%' or Twr_Nazwa like '%" & Filtr & "%'"
+            SQL_W = "(Twr_Kod like '%" & Filtr & "%' or Twr_EAN like '%" & Filtr & "%' or Twr_Nazwa like '%" & Filtr & "%')"
         End If
 
 

@@ -39,8 +39,8 @@ Partial Public Class Form1
 
         ' Available and on-hand quantities are read for today and the chosen warehouse. isnull
         ' shows 0 when the function returns no row.
-        Dim Dostepne As DataTable = Tabela_Select("isnull( (SELECT Dostepne FROM dbo.JK_Dostepne_MAG_TWR(GETDATE(), " & Mag_Id & ", cdn.towary.Twr_TwrId) AS Dostepne),0) " & _
-                                                      " AS Dostepne , isnull( (SELECT Ilosc FROM dbo.JK_Dostepne_MAG_TWR(GETDATE(), " & Mag_Id & ", cdn.towary.Twr_TwrId) AS stan),0) " & _
+        Dim Dostepne As DataTable = Tabela_Select("isnull( (SELECT TwI_Dostepne FROM dbo.JK_Dostepne_MAG_TWR(GETDATE(), " & Mag_Id & ", cdn.towary.Twr_TwrId) AS Dostepne),0) " & _
+                                                      " AS Dostepne , isnull( (SELECT TwI_Ilosc FROM dbo.JK_Dostepne_MAG_TWR(GETDATE(), " & Mag_Id & ", cdn.towary.Twr_TwrId) AS stan),0) " & _
                                                       " AS stan, CDN.Towary.*, CDN.TwrCeny.TwC_Wartosc", "CDN.TwrCeny INNER JOIN CDN.Towary ON CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId INNER JOIN CDN.DefCeny ON CDN.TwrCeny.TwC_TwCNumer = CDN.DefCeny.DfC_Lp", Filtr, "", False, 0)
         ' Only the columns defined on the grid are shown, not every column of CDN.Towary.
         Me.DGV_Cennik.AutoGenerateColumns = False

@@ -193,7 +193,7 @@ Module GenerujDokumenty
     Sub Generuj_Dokumenty(ByVal Dokument As String, ByVal _ID_dokumentu As Integer)
         GenerujDokumenty_BLAD = False
         ' Each run writes a new log file named by its start time, to the second.
-        writeFileLOG = New System.IO.StreamWriter(JK_LastChar(Rejestr_Odczytaj("Folder plików LOG eksportu"), "\") & "LOG_" & Format(Now, "yyyyMMdd_HHmmss") & ".txt".ToString())
+        writeFileLOG = New System.IO.StreamWriter(JK_LastChar(Rejestr_Odczytaj("Folder plików LOG eksportu"), "\") & "LOG_" & Format(Now, "yyyyMMdd_HHmmss") & ".txt".ToString()) With {.AutoFlush = True}
         'Logowanie do Opt!my
         Try
             LogowanieAutomatyczne()
@@ -280,6 +280,9 @@ Module GenerujDokumenty
             Faktura.DataSprzedazy = Format(Now(), "yyyy-MM-dd")
             Faktura.Podmiot = Kontrahent
             Faktura.MagazynZrodlowy = Magazyn_Zrodlowy
+            ' The payment form and term chosen on the contractor screen for this document.
+            Faktura.FormaPlatnosci = FormyPlatnosci("FPl_Nazwa='" & Replace(Form1.ComboBox_KNT_FormaPlatnosci.Text, "'", "''") & "'")
+            Faktura.Termin = Format(Now().AddDays(Form1.NumericUpDown_KNT_FormaPlatnosci.Value), "yyyy-MM-dd")
 
             Dodaj_Pozycje_Faktury(_ID_dokumentu)
 
