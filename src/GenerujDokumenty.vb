@@ -192,8 +192,10 @@ Module GenerujDokumenty
 
     Sub Generuj_Dokumenty(ByVal Dokument As String, ByVal _ID_dokumentu As Integer)
         GenerujDokumenty_BLAD = False
-        ' Each run writes a new log file named by its start time, to the second.
-        writeFileLOG = New System.IO.StreamWriter(JK_LastChar(Rejestr_Odczytaj("Folder plików LOG eksportu"), "\") & "LOG_" & Format(Now, "yyyyMMdd_HHmmss") & ".txt".ToString()) With {.AutoFlush = True}
+        ' Each run writes a new log file named by its start time, to the second; the previous run's
+        ' log is closed first, and a run in the same second adds to its file.
+        If writeFileLOG IsNot Nothing Then writeFileLOG.Close()
+        writeFileLOG = New System.IO.StreamWriter(JK_LastChar(Rejestr_Odczytaj("Folder plików LOG eksportu"), "\") & "LOG_" & Format(Now, "yyyyMMdd_HHmmss") & ".txt".ToString(), True) With {.AutoFlush = True}
         'Logowanie do Opt!my
         Try
             LogowanieAutomatyczne()

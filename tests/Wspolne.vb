@@ -17,7 +17,7 @@ Public Module Wspolne
         Directory.CreateDirectory(Folder_Log)
         File.WriteAllText(Path.Combine(Folder_Optima, "Serwer.txt"), Serwer)
         Dim Wartosci As New Dictionary(Of String, String) From {
-            {"Serwer_Adres", Serwer}, {"Serwer_Baza", "CDN_Test"}, {"Serwer_Login", "sa"},
+            {"Serwer_Adres", Serwer}, {"Serwer_Baza", If(Environment.GetEnvironmentVariable("BAZA"), "CDN_Test")}, {"Serwer_Login", "sa"},
             {"Serwer_Haslo", Module_JK_Funkcje.JK_Kr("sa", True)}, {"Sciezka_Optima", Folder_Optima},
             {"Nakladka_Operator", "ADMIN"}, {"Nakladka_Haslo", Module_JK_Funkcje.JK_Kr("admin", True)},
             {"Folder plików LOG eksportu", Folder_Log}}
@@ -28,6 +28,7 @@ Public Module Wspolne
 
     ' A setting of the test run; Nothing removes it, so that it reads as its default.
     Public Sub Ustaw(ByVal Nazwa As String, ByVal Wartosc As String)
+        JK_Rejestry.Rejestr_Program = "JKMagazyn3.Tests"
         Using K = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\JK_Bibliotekax_4\" & JK_Rejestry.Rejestr_Program)
             If Wartosc Is Nothing Then K.DeleteValue(Nazwa, False) Else K.SetValue(Nazwa, Wartosc)
         End Using
@@ -79,6 +80,39 @@ Public Module Wspolne
         T.Stop()
         Return Tekst
     End Function
+
+    ' The text of the status strip.
+    Public Function Status(ByVal F As Form) As String
+        Return CType(F.Controls.Find("SS_Dolny", True)(0), StatusStrip).Items(0).Text
+    End Function
+
+    ' The buffer number of the document being made.
+    Public Function Numer_Bufora(ByVal F As Form1) As Integer
+        Return GetType(Form1).GetField("_Nowy_Dokument_ID", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F)
+    End Function
+
+    ' Selects the grid's row whose cell in that column holds the text, as a click on it does.
+    Public Sub Wybierz_Wiersz(ByVal G As DataGridView, ByVal Kolumna As String, ByVal Tekst As String)
+        G.CurrentCell = G.Rows.Cast(Of DataGridViewRow).First(Function(W) W.Cells(Kolumna).Value.ToString.Contains(Tekst)).Cells(Kolumna)
+        Application.DoEvents()
+    End Sub
+
+    ' Logged in, a new document of that kind for the contractor with that code, on the document screen.
+    Public Function Dokument(ByVal Rodzaj As String, ByVal Kontrahent As String) As Form1
+        Dim F = Zalogowana()
+        CType(F.Controls.Find("Button_Nowy_" & Rodzaj, True)(0), Button).PerformClick()
+        Wybierz_Wiersz(F.DGV_KNT, "DGV_KNT_KOD", Kontrahent)
+        F.Button_KNT_Wybierz.PerformClick()
+        Return F
+    End Function
+
+    ' A line added on the document screen: the goods with that code, quantity and bonus.
+    Public Sub Dodaj_Pozycje(ByVal F As Form1, ByVal Towar As String, ByVal Ilosc As Decimal, ByVal Bonus As Decimal)
+        Wybierz_Wiersz(F.DGV_Towary, "DGV_Towary_Towar", "[" & Towar & "]")
+        F.NumericUpDown_DOK_Ilosc.Value = Ilosc
+        F.NumericUpDown_DOK_Bonus.Value = Bonus
+        F.Button_DOK_Dodaj.PerformClick()
+    End Sub
 
     ' Rows of the test database.
     Public Function Baza(ByVal Pola As String, ByVal Tabela As String, ByVal Warunek As String) As DataTable
