@@ -131,13 +131,15 @@ Partial Public Class Form1
 
 
         Ustal_Connection(Me, False, "KB;KP", True)
+
+        ' End stops the application at once, without closing events, so the form is never shown. A
+        ' Tag left as Nothing also compares equal to False here and ends the run too. It comes
+        ' before the table check, which would fail without a connection.
+        If Me.Tag = False Then End
+
         ' The table check queries the database, so it must stay after Ustal_Connection.
         Tabela_JK_MAG3()
         Funkcje_SQL()
-
-        ' End stops the application at once, without closing events, so the form is never shown. A
-        ' Tag left as Nothing also compares equal to False here and ends the run too.
-        If Me.Tag = False Then End
     End Sub
 
     ''' <summary>

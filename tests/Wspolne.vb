@@ -64,21 +64,24 @@ Public Module Wspolne
         Application.DoEvents()
     End Sub
 
+    ' The text of the last message that Odpowiedz answered.
+    Public Komunikat As String
+
     ' Runs an action that opens JK_Komunikat, answers it with the button of that number and
     ' returns the message's text ("" when no message came).
     Public Function Odpowiedz(ByVal Przycisk As Integer, ByVal Akcja As Action) As String
-        Dim Tekst As String = ""
+        Komunikat = ""
         Dim T As New Timer With {.Interval = 100}
         AddHandler T.Tick, Sub()
                                If Module_Komunikat.JK_Komunikat_Formatka Is Nothing Then Exit Sub
                                T.Stop()
-                               Tekst = Module_Komunikat.JK_Komunikat_Formatka.Controls.Find("Label_Tekst", True)(0).Text
+                               Komunikat = Module_Komunikat.JK_Komunikat_Formatka.Controls.Find("Label_Tekst", True)(0).Text
                                CType(Module_Komunikat.JK_Komunikat_Formatka.Controls.Find("Button" & Przycisk, True)(0), Button).PerformClick()
                            End Sub
         T.Start()
         Akcja()
         T.Stop()
-        Return Tekst
+        Return Komunikat
     End Function
 
     ' The text of the status strip.

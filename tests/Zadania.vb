@@ -31,15 +31,15 @@ Public Class Zadania
         Assert.Equal("Logowanie do systemu", Tytul(F))
     End Sub
 
-    <Fact> Public Sub Koniec_programu_konczy_proces()
-        For Each Ekran In {"1", "0"}
-            Dim P As New Process With {.StartInfo = New ProcessStartInfo("mono", """" & GetType(Zadania).Assembly.Location.Replace(".dll", ".exe") & """ " & Ekran) With {
+    <Fact> Public Sub Koniec_programu_konczy_proces_takze_bez_bazy()
+        For Each Ekran In {"1", "0", "bez_bazy"}
+            Dim P As New Process With {.StartInfo = New ProcessStartInfo("mono", """" & GetType(Zadania).Assembly.Location & """ " & Ekran) With {
                 .UseShellExecute = False, .RedirectStandardOutput = True}}
             P.Start()
             Dim Wyjscie = P.StandardOutput.ReadToEnd()
             Assert.True(P.WaitForExit(60000))
             Assert.Equal(0, P.ExitCode)
-            Assert.Contains("Koniec" & Ekran, Wyjscie)
+            Assert.Contains(If(Ekran = "bez_bazy", "Koniec: Brak połączenia z bazą danych", "Koniec" & Ekran), Wyjscie)
             Assert.DoesNotContain("po kliknięciu", Wyjscie)
         Next
     End Sub
