@@ -24,7 +24,7 @@ Public Module JK_Rejestry
                 If _Wartosc IsNot Nothing Then Return _Wartosc.ToString
             End Using
         Catch ex As Exception
-            If _Komunikat Then Blad_Rejestru(ex)
+            If _Komunikat Then Komunikat_Bledu("Rejestr", "Błąd rejestru: " & ex.Message)
         End Try
         Dim _Par = MyApp_Par_Dodatkowe.Znajdz(_Nazwa)
         Return If(_Par Is Nothing, "", _Par.Wartosc_Domyslna)
@@ -37,7 +37,7 @@ Public Module JK_Rejestry
                 _Klucz.SetValue(_Nazwa, If(_Wartosc, ""))
             End Using
         Catch ex As Exception
-            If _Komunikat Then Blad_Rejestru(ex)
+            If _Komunikat Then Komunikat_Bledu("Rejestr", "Błąd rejestru: " & ex.Message)
         End Try
     End Sub
 
@@ -45,10 +45,5 @@ Public Module JK_Rejestry
     Public Function Rejestr_Odczytaj_Sciezka_Optima() As String
         Return Rejestr_Odczytaj("Sciezka_Optima")
     End Function
-
-    Private Sub Blad_Rejestru(ByVal ex As Exception)
-        JK_Komunikat(_Tlo.Tlo_Pomaranczowe, _Ikona.Warning_, "Rejestr", "Błąd rejestru: " & ex.Message, "OK", _Button_Ikona.Check, "", _Button_Ikona.Escape,
-                     True, -1, DialogResult.OK, -1, "", _Button_Ikona.Escape, Nothing)
-    End Sub
 
 End Module

@@ -30,8 +30,7 @@ Public Module Module_JK_Tabele
         Catch ex As Exception
             _Formatka.Tag = False
             If Not _Bez_Komunikatu Then
-                JK_Komunikat(_Tlo.Tlo_Pomaranczowe, _Ikona.Warning_, "Błąd", "Brak połączenia z bazą danych: " & ex.Message, "OK", _Button_Ikona.Check, "", _Button_Ikona.Escape,
-                             True, -1, DialogResult.OK, -1, "", _Button_Ikona.Escape, _Formatka)
+                Komunikat_Bledu("Błąd", "Brak połączenia z bazą danych: " & ex.Message, _Formatka)
             End If
         End Try
     End Sub
@@ -74,7 +73,7 @@ Public Module Module_JK_Tabele
                 _Cmd.ExecuteNonQuery()
             End Using
         Catch ex As Exception When _Komunikat
-            Blad_SQL(ex)
+            Komunikat_Bledu("Błąd", "Błąd SQL: " & ex.Message)
             Throw
         End Try
     End Sub
@@ -88,14 +87,9 @@ Public Module Module_JK_Tabele
                 Return _T
             End Using
         Catch ex As Exception When _Komunikat
-            Blad_SQL(ex)
+            Komunikat_Bledu("Błąd", "Błąd SQL: " & ex.Message)
             Throw
         End Try
     End Function
-
-    Private Sub Blad_SQL(ByVal ex As Exception)
-        JK_Komunikat(_Tlo.Tlo_Pomaranczowe, _Ikona.Warning_, "Błąd", "Błąd SQL: " & ex.Message, "OK", _Button_Ikona.Check, "", _Button_Ikona.Escape,
-                     True, -1, DialogResult.OK, -1, "", _Button_Ikona.Escape, Nothing)
-    End Sub
 
 End Module

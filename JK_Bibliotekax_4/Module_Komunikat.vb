@@ -84,6 +84,12 @@ Public Module Module_Komunikat
         End Try
     End Function
 
+    ' komunikat o błędzie z jednym przyciskiem OK
+    Friend Sub Komunikat_Bledu(ByVal _Tytul As String, ByVal _Tekst As String, Optional ByVal _Wlasciciel As Object = Nothing)
+        JK_Komunikat(_Tlo.Tlo_Pomaranczowe, _Ikona.Warning_, _Tytul, _Tekst, "OK", _Button_Ikona.Check, "", _Button_Ikona.Escape,
+                     True, -1, DialogResult.OK, -1, "", _Button_Ikona.Escape, _Wlasciciel)
+    End Sub
+
     ' mała ikona przycisku rysowana w kodzie
     Private Function Ikona_Przycisku(ByVal _Rodzaj As _Button_Ikona) As Image
         Dim _Bmp As New Bitmap(20, 20)

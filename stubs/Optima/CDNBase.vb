@@ -226,4 +226,13 @@ Namespace CDNBase
 
     End Module
 
+    ''' <summary>A row that a collection gives by a filter: its id.</summary>
+    Public MustInherit Class Rekord
+        Public ReadOnly Property ID As Integer
+
+        Protected Sub New(ByVal Wiersz As DataRow, ByVal Kolumna As String)
+            ID = CInt(Wiersz(Kolumna))
+        End Sub
+    End Class
+
 End Namespace

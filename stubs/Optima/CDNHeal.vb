@@ -4,31 +4,19 @@
 Namespace CDNHeal
 
     Public NotInheritable Class IKontrahent
-        Private ReadOnly _ID As Integer
+        Inherits CDNBase.Rekord
 
         Friend Sub New(ByVal Wiersz As DataRow)
-            _ID = CInt(Wiersz("Knt_KntId"))
+            MyBase.New(Wiersz, "Knt_KntId")
         End Sub
-
-        Public ReadOnly Property ID As Integer
-            Get
-                Return _ID
-            End Get
-        End Property
     End Class
 
     Public NotInheritable Class IFormaPlatnosci
-        Private ReadOnly _ID As Integer
+        Inherits CDNBase.Rekord
 
         Friend Sub New(ByVal Wiersz As DataRow)
-            _ID = CInt(Wiersz("FPl_FPlId"))
+            MyBase.New(Wiersz, "FPl_FPlId")
         End Sub
-
-        Public ReadOnly Property ID As Integer
-            Get
-                Return _ID
-            End Get
-        End Property
     End Class
 
 End Namespace

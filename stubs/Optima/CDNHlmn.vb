@@ -31,17 +31,11 @@ Namespace CDNHlmn
     End Class
 
     Public NotInheritable Class IMagazyn
-        Private ReadOnly _ID As Integer
+        Inherits CDNBase.Rekord
 
         Friend Sub New(ByVal Wiersz As DataRow)
-            _ID = CInt(Wiersz("Mag_MagId"))
+            MyBase.New(Wiersz, "Mag_MagId")
         End Sub
-
-        Public ReadOnly Property ID As Integer
-            Get
-                Return _ID
-            End Get
-        End Property
     End Class
 
     ''' <summary>A document (header of CDN.TraNag) with its elements; ID is 0 until saved.</summary>
