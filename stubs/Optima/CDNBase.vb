@@ -7,15 +7,11 @@ Namespace CDNBase
     ''' <summary>Optima's application object (the program creates it with New).</summary>
     Public Class Application
 
-        Private _Zablokowana As Boolean = False
-
-        ' Optima takes a licence lock here; the stand-in only remembers it.
+        ' Optima takes a licence lock here; the stand-in has none to take.
         Public Sub LockApp(ByVal Modul As Integer, ByVal Czas As Integer, Optional ByVal Parametr As Object = Nothing)
-            _Zablokowana = True
         End Sub
 
         Public Sub UnlockApp()
-            _Zablokowana = False
         End Sub
 
         ''' <summary>Logs the operator in to the company (database "CDN_" &amp; Firma).

@@ -41,9 +41,6 @@ Namespace CDNHlmn
     ''' <summary>A document (header of CDN.TraNag) with its elements; ID is 0 until saved.</summary>
     Public NotInheritable Class IDokumentHaMag
 
-        Private _ID As Integer = 0
-        Private ReadOnly _Elementy As CDNBase.ICollection
-
         Public Property Rodzaj As Integer
         Public Property TypDokumentu As Integer
         ' Kept on the document; the stand-in writes no WZ of its own for it.
@@ -58,21 +55,13 @@ Namespace CDNHlmn
         Public Property FormaPlatnosci As CDNHeal.IFormaPlatnosci
         Public Property Termin As Date
 
-        Friend Sub New(ByVal Sesja As CDNBase.AdoSession)
-            _Elementy = New CDNBase.ICollection(Sesja, Nothing, Nothing, Function() New IElementHaMag(Sesja))
-        End Sub
-
+        ' 0 until Save gives the document its ID.
         Public ReadOnly Property ID As Integer
-            Get
-                Return _ID
-            End Get
-        End Property
-
         Public ReadOnly Property Elementy As CDNBase.ICollection
-            Get
-                Return _Elementy
-            End Get
-        End Property
+
+        Friend Sub New(ByVal Sesja As CDNBase.AdoSession)
+            Elementy = New CDNBase.ICollection(Sesja, Nothing, Nothing, Function() New IElementHaMag(Sesja))
+        End Sub
 
         Friend Sub Zapisz_ID(ByVal ID As Integer)
             _ID = ID
@@ -86,10 +75,10 @@ Namespace CDNHlmn
 
         Private ReadOnly _Sesja As CDNBase.AdoSession
         Private _TowarID As Integer
-        Private _TowarKod As String = ""
-        Private _TowarNazwa As String = ""
-        Private _Towar As ITowar
 
+        Public ReadOnly Property TowarKod As String = ""
+        Public ReadOnly Property TowarNazwa As String = ""
+        Public ReadOnly Property Towar As ITowar
         Public Property Ilosc As Double
         Public Property CenaT As Decimal
 
@@ -117,24 +106,6 @@ Namespace CDNHlmn
             End Set
         End Property
 
-        Public ReadOnly Property TowarKod As String
-            Get
-                Return _TowarKod
-            End Get
-        End Property
-
-        Public ReadOnly Property TowarNazwa As String
-            Get
-                Return _TowarNazwa
-            End Get
-        End Property
-
-        Public ReadOnly Property Towar As ITowar
-            Get
-                Return _Towar
-            End Get
-        End Property
-
         ' The name on this element only; the goods card keeps its own.
         Public Sub UstawNazweTowaru(ByVal Nazwa As String)
             _TowarNazwa = Nazwa
@@ -144,17 +115,11 @@ Namespace CDNHlmn
 
     ''' <summary>The goods of an element (CDN.Towary).</summary>
     Public NotInheritable Class ITowar
-        Private ReadOnly _Produkt As Integer
+        Public ReadOnly Property Produkt As Integer
 
         Friend Sub New(ByVal Produkt As Integer)
-            _Produkt = Produkt
+            Me.Produkt = Produkt
         End Sub
-
-        Public ReadOnly Property Produkt As Integer
-            Get
-                Return _Produkt
-            End Get
-        End Property
     End Class
 
 End Namespace
