@@ -355,9 +355,10 @@ Partial Public Class Form1
             Wczytaj_Elementy()
         End If
 
-        ' Clearing the filter and zeroing the quantity gets the screen ready for the next product
-        ' and turns adding off again.
+        ' Clearing the filter, reloading the goods and zeroing the quantity gets the screen ready
+        ' for the next product and turns adding off again.
         TextBox_DOK_Filtr.Text = ""
+        Wczytaj_Towary()
         NumericUpDown_DOK_Ilosc.Value = 0
         NumericUpDown_DOK_Bonus.Value = 0
         TextBox_DOK_Filtr.SelectAll()

@@ -196,14 +196,25 @@ Public Class Zadania
 
     <Fact> Public Sub Dodana_pozycja_trafia_do_bufora_i_do_zaplaty()
         Dim F = Dokument("Faktura", "ABC")
-        Dodaj_Pozycje(F, "CHLEB", 2, 1)
+        ' Each product as a user adds it: its code in the filter, Enter twice, quantity, bonus, Dodaj.
+        Dim Dodaj = Sub(Towar As String, Ilosc As Decimal, Bonus As Decimal)
+                        F.TextBox_DOK_Filtr.Text = Towar
+                        Klawisz(F.TextBox_DOK_Filtr, Keys.Enter)
+                        Klawisz(F.TextBox_DOK_Filtr, Keys.Enter)
+                        F.NumericUpDown_DOK_Ilosc.Value = Ilosc
+                        F.NumericUpDown_DOK_Bonus.Value = Bonus
+                        F.Button_DOK_Dodaj.PerformClick()
+                    End Sub
+        Dodaj("CHLEB", 2, 1)
         Dim W = Baza("MAG3_TwrId, MAG3_Ilosc, MAG3_Ilosc_Bonus", "JK_MAG3", "MAG3_TrnId = " & Numer_Bufora(F)).Rows(0)
         Assert.Equal({2D, 2D, 1D}, {CDec(W(0)), W(1), W(2)})
         Assert.Equal(1, F.DGV_DOK_ELEM.Rows.Count)
         Assert.Equal("Do zapłaty: " & Format(10.41, "### ##0.00") & " brutto", F.Label_DOK_Wartosc.Text)
         Try
             Ustaw("TAK - Bonus liczony w cenie towaru / NIE - cena 0,01PLN", "Tak")
-            Dodaj_Pozycje(F, "MLEKO", 1, 1)
+            Dodaj("MLEKO", 1, 1)
+            Dim Linie = Baza("MAG3_ID, MAG3_TwrId", "JK_MAG3", "MAG3_TrnId = " & Numer_Bufora(F)).Select("", "MAG3_ID")
+            Assert.Equal({2D, 1D}, Linie.Select(Function(L) CDec(L("MAG3_TwrId"))))
             Assert.Equal("Do zapłaty: " & Format(15.6 + 6.98, "### ##0.00") & " brutto", F.Label_DOK_Wartosc.Text)
         Finally
             Ustaw("TAK - Bonus liczony w cenie towaru / NIE - cena 0,01PLN", Nothing)
