@@ -12,6 +12,7 @@ OPERATOR=${OPERATOR:-ADMIN}              # the auto-login operator of "Zapisz do
 HASLO=${HASLO:-admin}
 
 command -v mono >/dev/null && command -v csharp >/dev/null || { apt-get update && DEBIAN_FRONTEND=noninteractive apt-get install -y mono-complete; }
+dpkg -s fonts-liberation >/dev/null 2>&1 || { apt-get update && DEBIAN_FRONTEND=noninteractive apt-get install -y fonts-liberation; }
 dotnet build JKMagazyn3.sln -c Release -v q -nologo
 stubs/SqlServer/run.sh "$BAZA" "$PORT"
 
@@ -27,4 +28,4 @@ JK_Bibliotekax_4.JK_Rejestry.Rejestr_Zapisz(\"Sciezka_Optima\", \"$OPTIMA\", fal
 JK_Bibliotekax_4.JK_Rejestry.Rejestr_Zapisz(\"Nakladka_Operator\", \"$OPERATOR\", false);
 JK_Bibliotekax_4.JK_Rejestry.Rejestr_Zapisz(\"Nakladka_Haslo\", JK_Bibliotekax_4.Module_JK_Funkcje.JK_Kr(\"$HASLO\", true, \"\"), false);
 JK_Bibliotekax_4.JK_Rejestry.Rejestr_Zapisz(\"Folder plików LOG eksportu\", \"$LOGI/\", false);"
-MONO_IOMAP=all exec mono src/bin/Release/net48/JKMagazyn3.exe "$@"
+FONTCONFIG_FILE="$PWD/fonts.conf" MONO_IOMAP=all exec mono src/bin/Release/net48/JKMagazyn3.exe "$@"

@@ -615,7 +615,6 @@ Partial Class Form1
         Me.DGV_KNT.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
         Me.DGV_KNT.RowTemplate.DefaultCellStyle.SelectionBackColor = System.Drawing.Color.SandyBrown
         Me.DGV_KNT.RowTemplate.DefaultCellStyle.SelectionForeColor = System.Drawing.Color.Black
-        Me.DGV_KNT.RowTemplate.Height = 18
         Me.DGV_KNT.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.DGV_KNT.Size = New System.Drawing.Size(461, 435)
         Me.DGV_KNT.TabIndex = 87
@@ -1182,7 +1181,6 @@ Partial Class Form1
         Me.DGV_Towary.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
         Me.DGV_Towary.RowTemplate.DefaultCellStyle.SelectionBackColor = System.Drawing.Color.SandyBrown
         Me.DGV_Towary.RowTemplate.DefaultCellStyle.SelectionForeColor = System.Drawing.Color.Black
-        Me.DGV_Towary.RowTemplate.Height = 14
         Me.DGV_Towary.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.DGV_Towary.Size = New System.Drawing.Size(323, 427)
         Me.DGV_Towary.TabIndex = 87
@@ -1482,7 +1480,6 @@ Partial Class Form1
         Me.DGV_DOK_ELEM.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
         Me.DGV_DOK_ELEM.RowTemplate.DefaultCellStyle.SelectionBackColor = System.Drawing.Color.SandyBrown
         Me.DGV_DOK_ELEM.RowTemplate.DefaultCellStyle.SelectionForeColor = System.Drawing.Color.Black
-        Me.DGV_DOK_ELEM.RowTemplate.Height = 18
         Me.DGV_DOK_ELEM.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.DGV_DOK_ELEM.Size = New System.Drawing.Size(669, 366)
         Me.DGV_DOK_ELEM.TabIndex = 86
@@ -1841,7 +1838,6 @@ Partial Class Form1
         Me.DGV_Cennik.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
         Me.DGV_Cennik.RowTemplate.DefaultCellStyle.SelectionBackColor = System.Drawing.Color.SandyBrown
         Me.DGV_Cennik.RowTemplate.DefaultCellStyle.SelectionForeColor = System.Drawing.Color.Black
-        Me.DGV_Cennik.RowTemplate.Height = 18
         Me.DGV_Cennik.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.DGV_Cennik.Size = New System.Drawing.Size(992, 425)
         Me.DGV_Cennik.TabIndex = 86
