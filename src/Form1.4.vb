@@ -62,6 +62,8 @@ Partial Public Class Form1
 
         Me.DGV_KNT.AutoGenerateColumns = False
         Me.DGV_KNT.DataSource = dt
+        ' Mono sizes AllCells columns to their cells only on layout, not on a new DataSource.
+        Me.DGV_KNT.PerformLayout()
         Me.DGV_KNT.Refresh()
 
     End Sub
@@ -93,6 +95,7 @@ Partial Public Class Form1
 
             Dim dtElem As DataTable = Tabela_Select(S, F, B, "", False, 0)
             Me.DGV_DOK_ELEM.DataSource = dtElem
+            Me.DGV_DOK_ELEM.PerformLayout() ' sizes the AllCells columns under Mono
         Else
             ' Without a new document the grid is emptied, which also turns saving off below.
             Me.DGV_DOK_ELEM.DataSource = Nothing
