@@ -88,7 +88,7 @@ Partial Public Class Form1
                                   " + (0.01 * JK_MAG3.MAG3_Ilosc_Bonus) ") &
                               " AS Wartosc"
 
-            Dim F As String = "CDN.TwrCeny INNER JOIN CDN.Towary ON CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId AND CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId INNER JOIN CDN.DefCeny ON CDN.TwrCeny.TwC_TwCNumer = CDN.DefCeny.DfC_DfCId INNER JOIN JK_MAG3 ON CDN.Towary.Twr_TwrId = JK_MAG3.MAG3_TwrId"
+            Dim F As String = "CDN.TwrCeny INNER JOIN CDN.Towary ON CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId AND CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId INNER JOIN CDN.DefCeny ON CDN.TwrCeny.TwC_TwCNumer = CDN.DefCeny.DfC_Lp INNER JOIN JK_MAG3 ON CDN.Towary.Twr_TwrId = JK_MAG3.MAG3_TwrId"
             ' Line values always use the price named "detaliczna", whatever price the price list
             ' shows. Only lines of the current document (MAG3_TrnId) are read.
             Dim B As String = "(CDN.DefCeny.DfC_Nazwa = N'detaliczna') and (MAG3_TrnId=" & _Nowy_Dokument_ID & ")"

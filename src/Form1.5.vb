@@ -115,7 +115,7 @@ Partial Public Class Form1
         Catch ex As Exception
 
             Login = Nothing
-            Application.UnlockApp()
+            If Application IsNot Nothing Then Application.UnlockApp()
             Application = Nothing
 
             TSL_Status.Text = "Błąd logowania do Optimy: " & ex.Message

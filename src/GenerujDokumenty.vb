@@ -291,12 +291,12 @@ Module GenerujDokumenty
             ' The document leaves the buffer only after all of its lines have been added.
             Faktura.Bufor = 0
 
-            ' A failure here is swallowed, so GenerujDokumenty_BLAD stays False and the status
-            ' form still closes.
+            ' A failure here goes on to the Catch below, so GenerujDokumenty_BLAD is set and the
+            ' status form stays open with the error.
             Try
                 Zapis_Sesji()
             Catch ex As Exception
-                '' sesja.Save() nigdy nie przejdzie ten błąd... HNM-5663
+                Throw
             End Try
 
         Catch ex As Exception
@@ -360,6 +360,7 @@ Module GenerujDokumenty
                 Faktura.DataDok = Format(Now(), "yyyy-MM-dd")
                 Faktura.DataSprzedazy = Format(Now(), "yyyy-MM-dd")
                 Faktura.Podmiot = Kontrahenci("Knt_Kod='!NIEOKREŚLONY!'")
+                Faktura.MagazynZrodlowy = Magazyn_Zrodlowy
 
                 'dodaje pozycje
                 Dim p As CDNHlmn.IElementHaMag

@@ -10,12 +10,16 @@ Public Class Zasady_Generowania
     Private Const Bonus_W_Cenie As String = "TAK - Bonus liczony w cenie towaru / NIE - cena 0,01PLN"
     Private Const Bonus_Na_Stanie As String = "TAK - Bonus pomniejsza stan magazynowy / NIE - jest usługą"
     Private Const Usluga_Bonus As String = "Nazwa usługi BONUS"
+    Private Const Przedrostek As String = "Przedrostek nazwy pozycji BONUS"
 
     <Fact> Public Sub Brak_towaru_z_PW_Tak_zapisuje_najpierw_PW_na_brakujaca_ilosc_potem_fakture()
         Try
             Ustaw(PW_Dla_Brakow, "Tak")
             ' CUKIER: dostępne 1, zamówione 3 -> PW na 2
             Assert.Equal({"303: CUKIER 'Cukier biały 1 kg' 2 x 4.10", "302: CUKIER 'Cukier biały 1 kg' 3 x 4.10"}, Zapisz_Fakture("CUKIER", 3, 0))
+            ' PW i faktura w magazynie z ustawień (MAGAZYN, id 1)
+            Dim Ostatni As Integer = Baza("max(TrN_TrNID) AS Ostatni", "CDN.TraNag", "").Rows(0)("Ostatni")
+            Assert.Equal({1, 1}, Baza("TrN_MagZrdId", "CDN.TraNag", "TrN_TrNID >= " & Ostatni - 1).Rows.Cast(Of DataRow).Select(Function(R) CInt(R(0))))
         Finally
             Ustaw(PW_Dla_Brakow, Nothing)
             Zamknij_Status()
@@ -38,8 +42,14 @@ Public Class Zasady_Generowania
             Assert.Equal({"302: MLEKO 'Mleko 2% 1 l' 4 x 3.49; BONUS '[BONUS -MLEKO] Mleko 2% 1 l' 2 x 0.01"}, Zapisz_Fakture("MLEKO", 4, 2))
             Ustaw(Bonus_W_Cenie, "Tak")
             Assert.Equal({"302: MLEKO 'Mleko 2% 1 l' 4 x 3.49; BONUS '[BONUS -MLEKO] Mleko 2% 1 l' 2 x 3.49"}, Zapisz_Fakture("MLEKO", 4, 2))
+            ' Nazwa pozycji BONUS dłuższa niż kolumna TrE_TwrNazwa: baza odrzuca dokument, okno statusu zostaje z błędem
+            Ustaw(Przedrostek, New String("B"c, 250))
+            Assert.Empty(Zapisz_Fakture("MLEKO", 4, 2))
+            Assert.True(GenerujDokumenty.GenerujDokumenty_BLAD)
+            Assert.Contains(Opisy(), Function(O) O.StartsWith("Błąd: "))
         Finally
             Ustaw(Bonus_W_Cenie, Nothing)
+            Ustaw(Przedrostek, Nothing)
             Zamknij_Status()
         End Try
     End Sub

@@ -107,10 +107,11 @@ insert into cdn.magazyny (mag_symbol, mag_nazwa) values
   ('MAGAZYN', 'Magazyn główny'),
   ('MAG2', 'Magazyn drugi');
 
+-- Prices are numbered by DfC_Lp; 'detaliczna' was removed and added again, so its id is not its number
 insert into cdn.defceny (dfc_dfcid, dfc_lp, dfc_nazwa) overriding system value values
-  (1, 1, 'detaliczna'),
+  (3, 1, 'detaliczna'),
   (2, 2, 'hurtowa');
-do $$ begin perform setval(pg_get_serial_sequence('cdn.defceny', 'dfc_dfcid'), 2); end $$;
+do $$ begin perform setval(pg_get_serial_sequence('cdn.defceny', 'dfc_dfcid'), 3); end $$;
 
 insert into cdn.towary (twr_kod, twr_ean, twr_nazwa, twr_jm, twr_nieaktywny, twr_typ, twr_produkt) values
   ('MLEKO', '5900000000011', 'Mleko 2% 1 l', 'szt', 0, 1, 0),          -- 1
