@@ -125,7 +125,7 @@ Partial Class Form1
         Me.DGV_DOK_ELEM_Cena = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DGV_DOK_ELEM_Ilosc = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DGV_DOK_ELEM_Wartosc = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Button_DOK_KsujPozycje = New System.Windows.Forms.Button()
+        Me.Button_DOK_KasujPozycje = New System.Windows.Forms.Button()
         Me.NumericUpDown_DOK_Ilosc = New System.Windows.Forms.NumericUpDown()
         Me.Label15 = New System.Windows.Forms.Label()
         Me.Button_DOK_Zapisz = New System.Windows.Forms.Button()
@@ -1278,7 +1278,7 @@ Partial Class Form1
         Me.Panel7.Controls.Add(Me.Label_DOK_Wartosc)
         Me.Panel7.Controls.Add(Me.Button_DOK_Dodaj)
         Me.Panel7.Controls.Add(Me.DGV_DOK_ELEM)
-        Me.Panel7.Controls.Add(Me.Button_DOK_KsujPozycje)
+        Me.Panel7.Controls.Add(Me.Button_DOK_KasujPozycje)
         Me.Panel7.Controls.Add(Me.NumericUpDown_DOK_Ilosc)
         Me.Panel7.Controls.Add(Me.Label15)
         Me.Panel7.Location = New System.Drawing.Point(332, 3)
@@ -1563,17 +1563,17 @@ Partial Class Form1
         Me.DGV_DOK_ELEM_Wartosc.ReadOnly = True
         Me.DGV_DOK_ELEM_Wartosc.Width = 71
         '
-        'Button_DOK_KsujPozycje
+        'Button_DOK_KasujPozycje
         '
-        Me.Button_DOK_KsujPozycje.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button_DOK_KsujPozycje.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.Button_DOK_KsujPozycje.Image = CType(resources.GetObject("Button_DOK_KsujPozycje.Image"), System.Drawing.Image)
-        Me.Button_DOK_KsujPozycje.Location = New System.Drawing.Point(621, 470)
-        Me.Button_DOK_KsujPozycje.Name = "Button_DOK_KsujPozycje"
-        Me.Button_DOK_KsujPozycje.Size = New System.Drawing.Size(45, 45)
-        Me.Button_DOK_KsujPozycje.TabIndex = 23
-        Me.Button_DOK_KsujPozycje.TextAlign = System.Drawing.ContentAlignment.BottomRight
-        Me.Button_DOK_KsujPozycje.UseVisualStyleBackColor = True
+        Me.Button_DOK_KasujPozycje.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Button_DOK_KasujPozycje.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.Button_DOK_KasujPozycje.Image = CType(resources.GetObject("Button_DOK_KasujPozycje.Image"), System.Drawing.Image)
+        Me.Button_DOK_KasujPozycje.Location = New System.Drawing.Point(621, 470)
+        Me.Button_DOK_KasujPozycje.Name = "Button_DOK_KasujPozycje"
+        Me.Button_DOK_KasujPozycje.Size = New System.Drawing.Size(45, 45)
+        Me.Button_DOK_KasujPozycje.TabIndex = 23
+        Me.Button_DOK_KasujPozycje.TextAlign = System.Drawing.ContentAlignment.BottomRight
+        Me.Button_DOK_KasujPozycje.UseVisualStyleBackColor = True
         '
         'NumericUpDown_DOK_Ilosc
         '

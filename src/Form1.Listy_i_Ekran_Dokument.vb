@@ -264,9 +264,9 @@ Partial Public Class Form1
     Private Sub DGV_DOK_ELEM_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV_DOK_ELEM.SelectionChanged
         If Me.DGV_DOK_ELEM.SelectedCells.Count > 0 Then
             ' Lines can be deleted only while building a new document.
-            Me.Button_DOK_KsujPozycje.Enabled = _czy_nowy_dokument
+            Me.Button_DOK_KasujPozycje.Enabled = _czy_nowy_dokument
         Else
-            Me.Button_DOK_KsujPozycje.Enabled = False
+            Me.Button_DOK_KasujPozycje.Enabled = False
             Me.NumericUpDown_DOK_Ilosc.Value = 0
             Me.NumericUpDown_DOK_Bonus.Value = 0
         End If
@@ -383,7 +383,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Usuwam pozycję z dokumentu
     ''' </summary>
-    Private Sub Button_DOK_KsujPozycje_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_DOK_KsujPozycje.Click
+    Private Sub Button_DOK_KasujPozycje_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_DOK_KasujPozycje.Click
         If JK_Komunikat(_Tlo.Tlo_Pomaranczowe, _Ikona.Warning_, "", "Czy skasować podświetloną pozycję?", "Tak", _Button_Ikona.Check, "Nie", _Button_Ikona.Escape, True, -1, Windows.Forms.DialogResult.OK, -1, "", _Button_Ikona.Button_Nowy_Dokument, Nothing) = JK_Komunikat_DialogResult_Enum.OK Then
             ' Deletes by MAG3_ID of the row holding the first selected cell, then reloads the
             ' lines and total.

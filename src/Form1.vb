@@ -49,7 +49,7 @@ Partial Public Class Form1
     Friend WithEvents TextBox_DOK_Filtr As System.Windows.Forms.TextBox
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Panel7 As System.Windows.Forms.Panel
-    Friend WithEvents Button_DOK_KsujPozycje As System.Windows.Forms.Button
+    Friend WithEvents Button_DOK_KasujPozycje As System.Windows.Forms.Button
     Friend WithEvents NumericUpDown_DOK_Ilosc As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents DGV_DOK_ELEM As System.Windows.Forms.DataGridView
