@@ -9,7 +9,7 @@ Partial Public Class Form1
     Inherits JK_Bibliotekax_4.Form_Pusta
 
     Sub Funkcje_SQL()
-        Dim PP As String = ""
+        Dim SQL As String = ""
         Dim pom As DataTable
 
         ' Each function is created only when sys.objects has no function of that name, so an
@@ -17,82 +17,82 @@ Partial Public Class Form1
         ' databases where the function is still missing.
         pom = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_Dostepne_MAG]') AND type in (N'FN', N'IF', N'TF', N'FS', N'FT')", "", False, 0)
         If pom.Rows.Count = 0 Then
-            PP = "CREATE FUNCTION [dbo].[JK_Dostepne_MAG](@Data varchar(50), @MAG_ID int) " & vbNewLine
-            PP = PP & "RETURNS TABLE" & vbNewLine
-            PP = PP & "AS" & vbNewLine
-            PP = PP & "Return" & vbNewLine
-            PP = PP & "(" & vbNewLine
+            SQL = "CREATE FUNCTION [dbo].[JK_Dostepne_MAG](@Data varchar(50), @MAG_ID int) " & vbNewLine
+            SQL = SQL & "RETURNS TABLE" & vbNewLine
+            SQL = SQL & "AS" & vbNewLine
+            SQL = SQL & "Return" & vbNewLine
+            SQL = SQL & "(" & vbNewLine
             ' Available quantity is on-hand minus reservations. For example, 10 on hand with 3
             ' reserved gives TwI_Dostepne = 7, and it can go below zero when reservations exceed
             ' stock.
-            PP = PP & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
+            SQL = SQL & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
             ' The inner query takes, for each goods and warehouse pair, the latest TwI_Data at or
             ' before @Data. The outer join keeps only the TwrIlosci row from that date. If two
             ' rows share that latest date, both are returned.
-            PP = PP & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102)) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
-            PP = PP & "WHERE Mag_MagId=@MAG_ID" & vbNewLine
-            PP = PP & ")" & vbNewLine
-            Tabela_WykonajPolecenie(PP, False, 0)
+            SQL = SQL & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102)) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
+            SQL = SQL & "WHERE Mag_MagId=@MAG_ID" & vbNewLine
+            SQL = SQL & ")" & vbNewLine
+            Tabela_WykonajPolecenie(SQL, False, 0)
         End If
 
         pom = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_Dostepne_MAG_TWR]') AND type in (N'FN', N'IF', N'TF', N'FS', N'FT')", "", False, 0)
         If pom.Rows.Count = 0 Then
-            PP = "CREATE FUNCTION [dbo].[JK_Dostepne_MAG_TWR](@Data varchar(50), @MAG_ID int, @Twr_ID int) " & vbNewLine
-            PP = PP & "RETURNS TABLE" & vbNewLine
-            PP = PP & "AS" & vbNewLine
-            PP = PP & "Return" & vbNewLine
-            PP = PP & "(" & vbNewLine
-            PP = PP & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
-            PP = PP & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102)) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
-            PP = PP & "WHERE TwI_TwrId=@Twr_ID and Mag_MagId=@MAG_ID" & vbNewLine
-            PP = PP & ")" & vbNewLine
-            Tabela_WykonajPolecenie(PP, False, 0)
+            SQL = "CREATE FUNCTION [dbo].[JK_Dostepne_MAG_TWR](@Data varchar(50), @MAG_ID int, @Twr_ID int) " & vbNewLine
+            SQL = SQL & "RETURNS TABLE" & vbNewLine
+            SQL = SQL & "AS" & vbNewLine
+            SQL = SQL & "Return" & vbNewLine
+            SQL = SQL & "(" & vbNewLine
+            SQL = SQL & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
+            SQL = SQL & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102)) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
+            SQL = SQL & "WHERE TwI_TwrId=@Twr_ID and Mag_MagId=@MAG_ID" & vbNewLine
+            SQL = SQL & ")" & vbNewLine
+            Tabela_WykonajPolecenie(SQL, False, 0)
         End If
 
         pom = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_Dostepne_TWR]') AND type in (N'FN', N'IF', N'TF', N'FS', N'FT')", "", False, 0)
         If pom.Rows.Count = 0 Then
-            PP = "CREATE FUNCTION [dbo].[JK_Dostepne_TWR](@Data varchar(50), @Twr_ID int) " & vbNewLine
-            PP = PP & "RETURNS TABLE " & vbNewLine
-            PP = PP & "AS" & vbNewLine
-            PP = PP & "RETURN " & vbNewLine
-            PP = PP & "(" & vbNewLine
-            PP = PP & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
-            PP = PP & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102)) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
-            PP = PP & "WHERE TwI_TwrId=@Twr_ID" & vbNewLine
-            PP = PP & ")" & vbNewLine
-            Tabela_WykonajPolecenie(PP, False, 0)
+            SQL = "CREATE FUNCTION [dbo].[JK_Dostepne_TWR](@Data varchar(50), @Twr_ID int) " & vbNewLine
+            SQL = SQL & "RETURNS TABLE " & vbNewLine
+            SQL = SQL & "AS" & vbNewLine
+            SQL = SQL & "RETURN " & vbNewLine
+            SQL = SQL & "(" & vbNewLine
+            SQL = SQL & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
+            SQL = SQL & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102)) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
+            SQL = SQL & "WHERE TwI_TwrId=@Twr_ID" & vbNewLine
+            SQL = SQL & ")" & vbNewLine
+            Tabela_WykonajPolecenie(SQL, False, 0)
         End If
 
         pom = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_Dostepne_not_MAG]') AND type in (N'FN', N'IF', N'TF', N'FS', N'FT')", "", False, 0)
         If pom.Rows.Count = 0 Then
-            PP = "CREATE FUNCTION [dbo].[JK_Dostepne_not_MAG](@Data varchar(50), @MAG_ID int) " & vbNewLine
-            PP = PP & "RETURNS TABLE " & vbNewLine
-            PP = PP & "AS" & vbNewLine
-            PP = PP & "RETURN " & vbNewLine
-            PP = PP & "(" & vbNewLine
-            PP = PP & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
-            PP = PP & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102)) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
+            SQL = "CREATE FUNCTION [dbo].[JK_Dostepne_not_MAG](@Data varchar(50), @MAG_ID int) " & vbNewLine
+            SQL = SQL & "RETURNS TABLE " & vbNewLine
+            SQL = SQL & "AS" & vbNewLine
+            SQL = SQL & "RETURN " & vbNewLine
+            SQL = SQL & "(" & vbNewLine
+            SQL = SQL & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
+            SQL = SQL & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102)) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
             ' This returns the latest stock of every item in all warehouses other than @MAG_ID.
-            PP = PP & "WHERE Mag_MagId<>@MAG_ID" & vbNewLine
-            PP = PP & ")" & vbNewLine
-            Tabela_WykonajPolecenie(PP, False, 0)
+            SQL = SQL & "WHERE Mag_MagId<>@MAG_ID" & vbNewLine
+            SQL = SQL & ")" & vbNewLine
+            Tabela_WykonajPolecenie(SQL, False, 0)
         End If
 
         pom = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_Dostepne_not_MAG_TWR]') AND type in (N'FN', N'IF', N'TF', N'FS', N'FT')", "", False, 0)
         If pom.Rows.Count = 0 Then
-            PP = "CREATE FUNCTION [dbo].[JK_Dostepne_not_MAG_TWR](@Data varchar(50), @MAG_ID int, @TWR_ID int) " & vbNewLine
-            PP = PP & "RETURNS TABLE " & vbNewLine
-            PP = PP & "AS" & vbNewLine
-            PP = PP & "RETURN " & vbNewLine
-            PP = PP & "(" & vbNewLine
-            PP = PP & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
+            SQL = "CREATE FUNCTION [dbo].[JK_Dostepne_not_MAG_TWR](@Data varchar(50), @MAG_ID int, @TWR_ID int) " & vbNewLine
+            SQL = SQL & "RETURNS TABLE " & vbNewLine
+            SQL = SQL & "AS" & vbNewLine
+            SQL = SQL & "RETURN " & vbNewLine
+            SQL = SQL & "(" & vbNewLine
+            SQL = SQL & "SELECT  CDN.Towary.Twr_TwrId as Twr_TwrId, Magazyny.Mag_MagId as Mag_MagId, CDN.Towary.Twr_Kod as Twr_Kod, CDN.TwrIlosci.TwI_Ilosc - CDN.TwrIlosci.TwI_Rezerwacje AS TwI_Dostepne, CDN.TwrIlosci.TwI_Ilosc as TwI_Ilosc, CDN.TwrIlosci.TwI_Braki as TwI_Braki, CDN.TwrIlosci.TwI_Rezerwacje as TwI_Rezerwacje, CDN.TwrIlosci.TwI_Zamowienia as TwI_Zamowienia, Magazyny.Mag_Symbol as Mag_Symbol" & vbNewLine
             ' Unlike the other functions, this one filters by goods inside the grouped subquery.
             ' Only that item's rows are grouped, and the result covers every warehouse except
             ' @MAG_ID.
-            PP = PP & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102) and TwrIlosci_1.TwI_TwrId=@TWR_ID) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
-            PP = PP & "WHERE Mag_MagId<>@MAG_ID" & vbNewLine
-            PP = PP & ")" & vbNewLine
-            Tabela_WykonajPolecenie(PP, False, 0)
+            SQL = SQL & "FROM         CDN.TwrIlosci INNER JOIN (SELECT TwrIlosci_1.TwI_TwrId AS IDTOWARU, TwrIlosci_1.TwI_MagId AS MAGID, MAX(TwrIlosci_1.TwI_Data) AS OSTDATA FROM CDN.TwrIlosci AS TwrIlosci_1 INNER JOIN CDN.Magazyny AS Magazyny_1 ON Magazyny_1.Mag_MagId = TwrIlosci_1.TwI_MagId WHERE (TwrIlosci_1.TwI_Data <= CONVERT(DATETIME, @Data, 102) and TwrIlosci_1.TwI_TwrId=@TWR_ID) GROUP BY TwrIlosci_1.TwI_TwrId, TwrIlosci_1.TwI_MagId) AS OSTSTANY ON OSTSTANY.IDTOWARU = CDN.TwrIlosci.TwI_TwrId AND OSTSTANY.OSTDATA = CDN.TwrIlosci.TwI_Data AND OSTSTANY.MAGID = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Magazyny AS Magazyny ON Magazyny.Mag_MagId = CDN.TwrIlosci.TwI_MagId INNER JOIN CDN.Towary ON CDN.TwrIlosci.TwI_TwrId = CDN.Towary.Twr_TwrId" & vbNewLine
+            SQL = SQL & "WHERE Mag_MagId<>@MAG_ID" & vbNewLine
+            SQL = SQL & ")" & vbNewLine
+            Tabela_WykonajPolecenie(SQL, False, 0)
         End If
 
 
@@ -485,9 +485,9 @@ Partial Public Class Form1
         ' Integer division equals real division only for even indices, so this test picks rows 0,
         ' 2, 4 and so on. For example, 3 \ 2 = 1 but 3 / 2 = 1.5.
         If e.RowIndex \ 2 = e.RowIndex / 2 Then
-            For Each w As DataGridViewCell In DGV_Towary.Rows(e.RowIndex).Cells
-                w.Style.BackColor = Color.LightYellow
-                w.Style.ApplyStyle(w.Style)
+            For Each komorka As DataGridViewCell In DGV_Towary.Rows(e.RowIndex).Cells
+                komorka.Style.BackColor = Color.LightYellow
+                komorka.Style.ApplyStyle(komorka.Style)
             Next
         End If
 
@@ -496,9 +496,9 @@ Partial Public Class Form1
     Private Sub DGV_DOK_ELEM_RowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DGV_DOK_ELEM.RowPrePaint
         ' This uses the same even-row test as DGV_Towary, so both grids shade their rows alike.
         If e.RowIndex \ 2 = e.RowIndex / 2 Then
-            For Each w As DataGridViewCell In DGV_DOK_ELEM.Rows(e.RowIndex).Cells
-                w.Style.BackColor = Color.LightYellow
-                w.Style.ApplyStyle(w.Style)
+            For Each komorka As DataGridViewCell In DGV_DOK_ELEM.Rows(e.RowIndex).Cells
+                komorka.Style.BackColor = Color.LightYellow
+                komorka.Style.ApplyStyle(komorka.Style)
             Next
         End If
 

@@ -39,12 +39,12 @@ Partial Public Class Form1
 
         ' Available and on-hand quantities are read for today and the chosen warehouse. isnull
         ' shows 0 when the function returns no row.
-        Dim Dostepne As DataTable = Tabela_Select("isnull( (SELECT TwI_Dostepne FROM dbo.JK_Dostepne_MAG_TWR(GETDATE(), " & Mag_Id & ", cdn.towary.Twr_TwrId) AS Dostepne),0) " & _
+        Dim dtCennik As DataTable = Tabela_Select("isnull( (SELECT TwI_Dostepne FROM dbo.JK_Dostepne_MAG_TWR(GETDATE(), " & Mag_Id & ", cdn.towary.Twr_TwrId) AS Dostepne),0) " & _
                                                       " AS Dostepne , isnull( (SELECT TwI_Ilosc FROM dbo.JK_Dostepne_MAG_TWR(GETDATE(), " & Mag_Id & ", cdn.towary.Twr_TwrId) AS stan),0) " & _
                                                       " AS stan, CDN.Towary.*, CDN.TwrCeny.TwC_Wartosc", "CDN.TwrCeny INNER JOIN CDN.Towary ON CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId INNER JOIN CDN.DefCeny ON CDN.TwrCeny.TwC_TwCNumer = CDN.DefCeny.DfC_Lp", Filtr, "", False, 0)
         ' Only the columns defined on the grid are shown, not every column of CDN.Towary.
         Me.DGV_Cennik.AutoGenerateColumns = False
-        Me.DGV_Cennik.DataSource = Dostepne
+        Me.DGV_Cennik.DataSource = dtCennik
         Me.DGV_Cennik.Refresh()
     End Sub
     ''' <summary>
@@ -77,7 +77,7 @@ Partial Public Class Form1
         Me.DGV_DOK_ELEM.AutoGenerateColumns = False
 
         If _czy_nowy_dokument = True Then
-            Dim S As String = "MAG3_ID, " &
+            Dim Pola As String = "MAG3_ID, " &
                               "CAST(CDN.TwrCeny.TwC_Wartosc AS varchar(10)) + CHAR(13) + CDN.Towary.Twr_JM AS TrE_CenaW_JM, " &
                               "CAST(JK_MAG3.MAG3_Ilosc AS varchar(10)) + CHAR(13)  + '+' + CAST(JK_MAG3.MAG3_Ilosc_Bonus AS varchar(10)) AS TrE_IloscJM_Bonus, " &
                               "CDN.Towary.Twr_Kod + CHAR(13) + CDN.Towary.Twr_EAN AS TrE_TwrKod_Ean, " &
@@ -88,12 +88,12 @@ Partial Public Class Form1
                                   " + (0.01 * JK_MAG3.MAG3_Ilosc_Bonus) ") &
                               " AS Wartosc"
 
-            Dim F As String = "CDN.TwrCeny INNER JOIN CDN.Towary ON CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId AND CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId INNER JOIN CDN.DefCeny ON CDN.TwrCeny.TwC_TwCNumer = CDN.DefCeny.DfC_Lp INNER JOIN JK_MAG3 ON CDN.Towary.Twr_TwrId = JK_MAG3.MAG3_TwrId"
+            Dim Tabela As String = "CDN.TwrCeny INNER JOIN CDN.Towary ON CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId AND CDN.TwrCeny.TwC_TwrID = CDN.Towary.Twr_TwrId INNER JOIN CDN.DefCeny ON CDN.TwrCeny.TwC_TwCNumer = CDN.DefCeny.DfC_Lp INNER JOIN JK_MAG3 ON CDN.Towary.Twr_TwrId = JK_MAG3.MAG3_TwrId"
             ' Line values always use the price named "detaliczna", whatever price the price list
             ' shows. Only lines of the current document (MAG3_TrnId) are read.
-            Dim B As String = "(CDN.DefCeny.DfC_Nazwa = N'detaliczna') and (MAG3_TrnId=" & _Nowy_Dokument_ID & ")"
+            Dim Warunek As String = "(CDN.DefCeny.DfC_Nazwa = N'detaliczna') and (MAG3_TrnId=" & _Nowy_Dokument_ID & ")"
 
-            Dim dtElem As DataTable = Tabela_Select(S, F, B, "", False, 0)
+            Dim dtElem As DataTable = Tabela_Select(Pola, Tabela, Warunek, "", False, 0)
             Me.DGV_DOK_ELEM.DataSource = dtElem
             Me.DGV_DOK_ELEM.PerformLayout() ' sizes the AllCells columns under Mono
         Else
@@ -349,10 +349,10 @@ Partial Public Class Form1
             ' Decimal commas are turned into dots so SQL reads a number and the comma does not
             ' split the value list. Example: a quantity of 1,5 under a Polish culture is sent as
             ' 1.5.
-            Dim T As String = "JK_Mag3", P As String = "MAG3_TrnId, MAG3_TwrId, MAG3_Ilosc, MAG3_Ilosc_Bonus", _
-            V As String = _Nowy_Dokument_ID & "," & twr_ID & "," & ilosc.ToString.Replace(",", ".") & "," & bonus.ToString.Replace(",", ".")
+            Dim Tabela As String = "JK_Mag3", Pola As String = "MAG3_TrnId, MAG3_TwrId, MAG3_Ilosc, MAG3_Ilosc_Bonus", _
+            Wartosci As String = _Nowy_Dokument_ID & "," & twr_ID & "," & ilosc.ToString.Replace(",", ".") & "," & bonus.ToString.Replace(",", ".")
 
-            Tabela_Insert(T, P, V, "MAG3_ID", "MAG3_ID", False, 0)
+            Tabela_Insert(Tabela, Pola, Wartosci, "MAG3_ID", "MAG3_ID", False, 0)
 
             ' Reloading recounts the total and the save button state.
             Wczytaj_Elementy()
@@ -414,9 +414,9 @@ Partial Public Class Form1
                 Me.TextBox_KNT_Adres4.Text = T.Rows(0)("Knt_KodPocztowy")
                 Me.TextBox_KNT_Adres5.Text = T.Rows(0)("Knt_Miasto")
                 ' With no matching payment form the combo text is left empty.
-                Dim Tj As DataTable = Tabela_Select("*", "cdn.FormyPlatnosci", "FPl_FPlId=" & T.Rows(0)("Knt_FplID"), "", False, 0)
-                If Tj.Rows.Count > 0 Then
-                    Me.ComboBox_KNT_FormaPlatnosci.Text = Tj.Rows(0)("FPl_Nazwa")
+                Dim dtForma As DataTable = Tabela_Select("*", "cdn.FormyPlatnosci", "FPl_FPlId=" & T.Rows(0)("Knt_FplID"), "", False, 0)
+                If dtForma.Rows.Count > 0 Then
+                    Me.ComboBox_KNT_FormaPlatnosci.Text = dtForma.Rows(0)("FPl_Nazwa")
                 Else
                     Me.ComboBox_KNT_FormaPlatnosci.Text = ""
                 End If
@@ -431,8 +431,8 @@ Partial Public Class Form1
     ''' Wczytuje dostępne formy płatności
     ''' </summary>
     Public Sub Wczytaj_FormyPlatnosci()
-        Dim Dok As DataTable = Tabela_Select("FPl_Nazwa", "cdn.FormyPlatnosci", "", "", False, 0)
-        Me.ComboBox_KNT_FormaPlatnosci.DataSource = Dok
+        Dim dt As DataTable = Tabela_Select("FPl_Nazwa", "cdn.FormyPlatnosci", "", "", False, 0)
+        Me.ComboBox_KNT_FormaPlatnosci.DataSource = dt
         Me.ComboBox_KNT_FormaPlatnosci.DisplayMember = "FPl_Nazwa"
     End Sub
     ''' <summary>

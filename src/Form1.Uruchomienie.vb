@@ -147,9 +147,9 @@ Partial Public Class Form1
     ''' existing table is never altered, so a change to the CREATE text reaches only new databases.
     ''' </summary>
     Sub Tabela_JK_MAG3()
-        Dim X As DataTable
-        X = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_MAG3]') AND type in (N'U')", "", False, 0)
-        If X.Rows.Count = 0 Then
+        Dim pom As DataTable
+        pom = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_MAG3]') AND type in (N'U')", "", False, 0)
+        If pom.Rows.Count = 0 Then
             Dim SQL As String = ""
             SQL &= "CREATE TABLE [dbo].[JK_MAG3]( " & vbNewLine
             ' The server assigns MAG3_ID from 1 upward in steps of 1, so inserts must not supply

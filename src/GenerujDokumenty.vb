@@ -23,7 +23,7 @@ Module GenerujDokumenty
     Dim Magazyny As CDNHlmn.Magazyny
     Dim Magazyn_Zrodlowy As CDNHlmn.IMagazyn
     Dim Magazyn_Docelowy As CDNHlmn.IMagazyn
-    Dim _Kontrahent As Integer
+    Dim _Kontrahent_ID As Integer
 
     Dim _BONUS_ID_Towaru As Integer = 0
     Dim _Bonus_Grosz As Boolean = False
@@ -148,22 +148,22 @@ Module GenerujDokumenty
 
     End Sub
     Private Sub Generuj_FS_do_WZ()
-        Dim FS As CDNHlmn.DokumentyHaMag
-        Dim WZ As CDNHlmn.IDokumentHaMag
-        FS = Sesja.CreateObject("CDN.DokumentyHaMag")
-        WZ = FS.AddNew()
-        WZ.Rodzaj = 302004
-        WZ.TypDokumentu = 302
+        Dim Dokumenty As CDNHlmn.DokumentyHaMag
+        Dim FS As CDNHlmn.IDokumentHaMag
+        Dokumenty = Sesja.CreateObject("CDN.DokumentyHaMag")
+        FS = Dokumenty.AddNew()
+        FS.Rodzaj = 302004
+        FS.TypDokumentu = 302
 
-        WZ.Bufor = 1
-        WZ.DataWys = Format(Now(), "yyyy-MM-dd")
-        WZ.DataDok = Format(Now(), "yyyy-MM-dd")
-        WZ.DataSprzedazy = Format(Now(), "yyyy-MM-dd")
-        WZ.Podmiot = Faktura.Podmiot
-        WZ.MagazynZrodlowy = Faktura.MagazynZrodlowy
+        FS.Bufor = 1
+        FS.DataWys = Format(Now(), "yyyy-MM-dd")
+        FS.DataDok = Format(Now(), "yyyy-MM-dd")
+        FS.DataSprzedazy = Format(Now(), "yyyy-MM-dd")
+        FS.Podmiot = Faktura.Podmiot
+        FS.MagazynZrodlowy = Faktura.MagazynZrodlowy
 
         Dim newEl As CDNHlmn.IElementHaMag
-        With WZ.Elementy
+        With FS.Elementy
             For Each el As CDNHlmn.IElementHaMag In Faktura.Elementy
                 ' Only elements whose Towar.Produkt is 1 are copied to the new document.
                 If el.Towar.Produkt = 1 Then
@@ -179,13 +179,13 @@ Module GenerujDokumenty
         Form1.dodajopis("Zapisuję dokument FS do bazy...")
         Sesja.Save()
 
-        Dim FS_FA_nagTabela, FS_WZ_nagTabela As String
+        Dim Relacja_FS_WZ, Relacja_WZ_FS As String
         ' The relation is written in both directions, one row per direction, after Save has
-        ' assigned WZ.ID.
-        FS_FA_nagTabela = "302," & WZ.ID & ",306," & Faktura.ID & ",0"
-        FS_WZ_nagTabela = "306," & Faktura.ID & ",302," & WZ.ID & ",0"
-        Tabela_Insert(" CDN.TraNagRelacje", "TrR_TrNTyp, TrR_TrNId, TrR_FaTyp, TrR_FaId, TrR_Flaga", FS_FA_nagTabela, "TrR_TrRId", "TrR_TrRId")
-        Tabela_Insert(" CDN.TraNagRelacje", "TrR_TrNTyp, TrR_TrNId, TrR_FaTyp, TrR_FaId, TrR_Flaga", FS_WZ_nagTabela, "TrR_TrRId", "TrR_TrRId")
+        ' assigned FS.ID.
+        Relacja_FS_WZ = "302," & FS.ID & ",306," & Faktura.ID & ",0"
+        Relacja_WZ_FS = "306," & Faktura.ID & ",302," & FS.ID & ",0"
+        Tabela_Insert(" CDN.TraNagRelacje", "TrR_TrNTyp, TrR_TrNId, TrR_FaTyp, TrR_FaId, TrR_Flaga", Relacja_FS_WZ, "TrR_TrRId", "TrR_TrRId")
+        Tabela_Insert(" CDN.TraNagRelacje", "TrR_TrNTyp, TrR_TrNId, TrR_FaTyp, TrR_FaId, TrR_Flaga", Relacja_WZ_FS, "TrR_TrRId", "TrR_TrRId")
 
         Form1.dodajopis("Zapisuję dokumenty FS do bazy.")
     End Sub
@@ -203,7 +203,7 @@ Module GenerujDokumenty
 
             ' This reads the first selected row; with no selection it throws, which the outer
             ' Catch reports.
-            _Kontrahent = Form1.DGV_KNT.SelectedRows(0).Cells("DGV_KNT_KntID").Value
+            _Kontrahent_ID = Form1.DGV_KNT.SelectedRows(0).Cells("DGV_KNT_KntID").Value
 
             ' True only when the answer is "NIE", meaning a 0.01 price; any other value, including
             ' empty, uses the product price.
@@ -253,7 +253,7 @@ Module GenerujDokumenty
 
             'powtarzam zapytanie po wygenerowaniu PW, bo przy wygenerowaniu PW następuje update i mogą się zmienić kolejność pozycji i przesunąć ID
             Faktura = Faktury.AddNew
-            Kontrahent = Kontrahenci("Knt_KntId=" & _Kontrahent)
+            Kontrahent = Kontrahenci("Knt_KntId=" & _Kontrahent_ID)
 
             Select Case Dokument
                 Case "WZ"
