@@ -288,7 +288,7 @@ Partial Public Class Form1
         _Nowy_Kontrahent = False
 
         Panel_Lista_Kontrahentow.Enabled = True
-        DGV_KNT.ForeColor = Color.Black()
+        DGV_KNT.ForeColor = Color.Black
         Button_KNT_Wybierz.Enabled = True
 
         CheckBox_KNT_BlokadaPlatnosci.Visible = True

@@ -90,7 +90,7 @@ Partial Public Class Form1
             Environment.CurrentDirectory = Rejestr_Odczytaj_Sciezka_Optima()
             My.Computer.FileSystem.CurrentDirectory = Environment.CurrentDirectory
 
-            Application.LockApp(513, 5000, )
+            Application.LockApp(513, 5000)
 
             'pobranie operatora
             Dim [OPERATOR] As String = Mid(ComboBox_Logowanie_Operator.Text.Trim, 2, InStr(ComboBox_Logowanie_Operator.Text, "]") - 2)

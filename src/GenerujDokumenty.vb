@@ -195,7 +195,7 @@ Module GenerujDokumenty
         ' Each run writes a new log file named by its start time, to the second; the previous run's
         ' log is closed first, and a run in the same second adds to its file.
         If writeFileLOG IsNot Nothing Then writeFileLOG.Close()
-        writeFileLOG = New System.IO.StreamWriter(JK_LastChar(Rejestr_Odczytaj("Folder plików LOG eksportu"), "\") & "LOG_" & Format(Now, "yyyyMMdd_HHmmss") & ".txt".ToString(), True) With {.AutoFlush = True}
+        writeFileLOG = New System.IO.StreamWriter(JK_LastChar(Rejestr_Odczytaj("Folder plików LOG eksportu"), "\") & "LOG_" & Format(Now, "yyyyMMdd_HHmmss") & ".txt", True) With {.AutoFlush = True}
         'Logowanie do Opt!my
         Try
             LogowanieAutomatyczne()
@@ -316,14 +316,13 @@ Module GenerujDokumenty
 
         ' The status form stays open after an error so its messages remain readable.
         If GenerujDokumenty_BLAD = False Then
-            CType(Form_Status_Formatka, Form).Close()
+            Form_Status_Formatka.Close()
         End If
     End Sub
 
 
     Private Function Sprawdz_Dostepnosc_Towaru(ByVal _ID_dokumentu As Integer) As Boolean
         'sprawdzam
-        Dim Status As Boolean = False
         Dim Tabela As DataTable
         Dim Array_Brakow As New ArrayList
 
@@ -389,8 +388,6 @@ Module GenerujDokumenty
             'jak nie ma braków to OK
             Return True
         End If
-
-        Return Status
     End Function
 
 End Module
