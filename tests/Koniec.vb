@@ -1,5 +1,5 @@
 ''' <summary>
-''' The tests' own entry point for the jobs that end the program: "JKMagazyn3.Tests.exe 1" starts
+''' The tests' own entry point for the ways the program ends: "JKMagazyn3.Tests.exe 1" starts
 ''' Form1 as the program does and presses Koniec programu on the login screen, "0" on the document
 ''' choice screen, "bez_bazy" starts it with no database to reach and answers the message. The
 ''' program's End must end the process before the line after it.

@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' One test a job of shared/JOBS.md, through Form1's default instance as the program joins it.
+''' One test for each task the program does, through Form1's default instance as the program joins it.
 ''' </summary>
 Public Class Zadania
 
